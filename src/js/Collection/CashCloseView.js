@@ -34,3 +34,14 @@ document.addEventListener('click', function (e) {
         window.print();
     }
 }, true);
+
+// Mono's ScriptManager also names an update panel that sits inside a refreshed one among the panels to refresh,
+// though the outer panel's content brings it; when the inner panel was hidden before (UpdatePanel1 until View or
+// Edit), the client stopped with "Could not find UpdatePanel". Leave the nested ones to their outer panel.
+window.addEventListener('load', function () {
+    var manager = Sys.WebForms.PageRequestManager.getInstance(), split = manager._splitNodeIntoArray;
+    manager._splitNodeIntoArray = function (node) {
+        var ids = split.call(this, node), nested = this._childUpdatePanelIDs || [];
+        return node.type !== 'panelsToRefreshIDs' ? ids : ids.filter(function (id) { return nested.indexOf(id) < 0; });
+    };
+});

@@ -23,7 +23,7 @@ start_db() {
     mkdir -p "$RUN"
     if [ ! -s "$RUN/pg/PG_VERSION" ]; then
         mkdir -p "$RUN/pg"
-        [ "$(id -u)" = 0 ] && chown postgres "$RUN/pg"
+        if [ "$(id -u)" = 0 ]; then chown postgres "$RUN/pg"; fi
         as_postgres "$PG_BIN/initdb" -D "$RUN/pg" -U postgres --auth=trust >/dev/null
     fi
     if ! as_postgres "$PG_BIN/pg_ctl" -D "$RUN/pg" status >/dev/null 2>&1; then
@@ -55,13 +55,13 @@ start_site() {
 }
 
 stop_site() {
-    [ -f "$RUN/nginx.pid" ] && nginx -c "$RUN/nginx.conf" -p "$RUN" -s stop 2>/dev/null || true
-    [ -f "$RUN/fastcgi.pid" ] && { kill "$(cat "$RUN/fastcgi.pid")" 2>/dev/null || true; rm -f "$RUN/fastcgi.pid"; }
+    if [ -f "$RUN/nginx.pid" ]; then nginx -c "$RUN/nginx.conf" -p "$RUN" -s stop 2>/dev/null || true; fi
+    if [ -f "$RUN/fastcgi.pid" ]; then kill "$(cat "$RUN/fastcgi.pid")" 2>/dev/null || true; rm -f "$RUN/fastcgi.pid"; fi
 }
 
 stop() {
     stop_site
-    [ -s "$RUN/pg/PG_VERSION" ] && as_postgres "$PG_BIN/pg_ctl" -D "$RUN/pg" -m fast stop >/dev/null 2>&1 || true
+    if [ -s "$RUN/pg/PG_VERSION" ]; then as_postgres "$PG_BIN/pg_ctl" -D "$RUN/pg" -m fast stop >/dev/null 2>&1 || true; fi
 }
 
 case "${1:-}" in

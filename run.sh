@@ -15,19 +15,25 @@ setting() { sed -n "s/.*$1=\([^;\"]*\).*/\1/p" <<<"$conn"; }
 DB_PORT=$(setting Port) DB_NAME=$(setting Database) DB_USER=$(setting Username)
 PG_BIN=$(ls -d /usr/lib/postgresql/*/bin | sort -V | tail -n 1)
 URL=http://127.0.0.1:$SITE_PORT
+# PostgreSQL runs as user postgres: where that user cannot reach this folder (a clone under /root, say), the
+# cluster lives in its home instead of .run/pg.
+PG_DATA=$RUN/pg
+if [ "$(id -u)" = 0 ] && ! runuser -u postgres -- test -x "$ROOT"; then
+    PG_DATA=$(getent passwd postgres | cut -d: -f6)/cashclose-$(printf %s "$ROOT" | md5sum | cut -c1-8)
+fi
 
 as_postgres() { if [ "$(id -u)" = 0 ]; then runuser -u postgres -- "$@"; else "$@"; fi; }
 psql_as() { local user=$1; shift; PGOPTIONS=--client-min-messages=warning psql -q -v ON_ERROR_STOP=1 -h 127.0.0.1 -p "$DB_PORT" -U "$user" "$@"; }
 
 start_db() {
     mkdir -p "$RUN"
-    if [ ! -s "$RUN/pg/PG_VERSION" ]; then
-        mkdir -p "$RUN/pg"
-        if [ "$(id -u)" = 0 ]; then chown postgres "$RUN/pg"; fi
-        as_postgres "$PG_BIN/initdb" -D "$RUN/pg" -U postgres --auth=trust >/dev/null
+    if [ ! -s "$PG_DATA/PG_VERSION" ]; then
+        mkdir -p "$PG_DATA"
+        if [ "$(id -u)" = 0 ]; then chown postgres "$PG_DATA"; fi
+        as_postgres "$PG_BIN/initdb" -D "$PG_DATA" -U postgres --auth=trust >/dev/null
     fi
-    if ! as_postgres "$PG_BIN/pg_ctl" -D "$RUN/pg" status >/dev/null 2>&1; then
-        as_postgres "$PG_BIN/pg_ctl" -D "$RUN/pg" -l "$RUN/pg/server.log" -w \
+    if ! as_postgres "$PG_BIN/pg_ctl" -D "$PG_DATA" status >/dev/null 2>&1; then
+        as_postgres "$PG_BIN/pg_ctl" -D "$PG_DATA" -l "$PG_DATA/server.log" -w \
             -o "-p $DB_PORT -c listen_addresses=127.0.0.1 -c unix_socket_directories=''" start >/dev/null
     fi
     psql_as postgres -d postgres -tAc "SELECT 1 FROM pg_roles WHERE rolname = '$DB_USER'" | grep -q 1 ||
@@ -61,7 +67,7 @@ stop_site() {
 
 stop() {
     stop_site
-    if [ -s "$RUN/pg/PG_VERSION" ]; then as_postgres "$PG_BIN/pg_ctl" -D "$RUN/pg" -m fast stop >/dev/null 2>&1 || true; fi
+    if [ -s "$PG_DATA/PG_VERSION" ]; then as_postgres "$PG_BIN/pg_ctl" -D "$PG_DATA" -m fast stop >/dev/null 2>&1 || true; fi
 }
 
 case "${1:-}" in

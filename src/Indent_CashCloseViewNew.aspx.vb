@@ -401,7 +401,7 @@ Partial Class Indent_CashCloseViewNew
     Protected Sub grdDenominations_RowDataBound(sender As Object, e As GridViewRowEventArgs) Handles grdDenominations.RowDataBound
 
         If e.Row.RowType = DataControlRowType.Header Then
-            If e.Row.DataItem = "Amonut" Then
+            If e.Row.Cells(e.Row.Cells.Count - 1).Text = "Amount" Then
                 e.Row.HorizontalAlign = HorizontalAlign.Right
             End If
 

@@ -296,43 +296,43 @@ Partial Class Indent_CashCloseViewNew
 
         Try
             Dim _cashCloseDto As New CashCloseDto
-            Dim _DeminationDto As DenominationDto
-            Dim _DeminationDtoList As New List(Of DenominationDto)
+            Dim _DenominationDto As DenominationDto
+            Dim _DenominationDtoList As New List(Of DenominationDto)
             Dim _cashCloseBll As New CashCloseBLL
             Dim CashTypeLedger As String
 
 
             Dim Total_Cash As Integer
-            Dim DemnationAmount As Integer
+            Dim DenominationAmount As Integer
 
             For i As Integer = 0 To grdDenominations.Rows.Count - 1
 
                 If Val(CType(grdDenominations.Rows(i).FindControl("txtNoOfCurrency"), HtmlInputText).Value) > 0 Or _
                     Val(CType(grdDenominations.Rows(i).FindControl("txtNoOfCoin"), HtmlInputText).Value) > 0 Then
-                    _DeminationDto = New DenominationDto
+                    _DenominationDto = New DenominationDto
 
-                    _DeminationDto.DenominationSerial = Val(CType(grdDenominations.Rows(i).FindControl("hdnDemnSerial"), HtmlInputHidden).Value)
-                    _DeminationDto.DenominationValue = CType(Val(CType(grdDenominations.Rows(i).FindControl("hdnDemnValue"), HtmlInputHidden).Value), Decimal)
-                    _DeminationDto.DenominatioType = CType(CType(grdDenominations.Rows(i).FindControl("hdnDemnType"), HtmlInputHidden).Value, Char)
-                    _DeminationDto.NoOfCoin = Val(CType(grdDenominations.Rows(i).FindControl("txtNoOfCoin"), HtmlInputText).Value)
-                    _DeminationDto.NoOfCurrency = Val(CType(grdDenominations.Rows(i).FindControl("txtNoOfCurrency"), HtmlInputText).Value)
-                    _DeminationDto.adUserCode = hdnAUsCode.Value
+                    _DenominationDto.DenominationSerial = Val(CType(grdDenominations.Rows(i).FindControl("hdnDemnSerial"), HtmlInputHidden).Value)
+                    _DenominationDto.DenominationValue = CType(Val(CType(grdDenominations.Rows(i).FindControl("hdnDemnValue"), HtmlInputHidden).Value), Decimal)
+                    _DenominationDto.DenominationType = CType(CType(grdDenominations.Rows(i).FindControl("hdnDemnType"), HtmlInputHidden).Value, Char)
+                    _DenominationDto.NoOfCoin = Val(CType(grdDenominations.Rows(i).FindControl("txtNoOfCoin"), HtmlInputText).Value)
+                    _DenominationDto.NoOfCurrency = Val(CType(grdDenominations.Rows(i).FindControl("txtNoOfCurrency"), HtmlInputText).Value)
+                    _DenominationDto.adUserCode = hdnAUsCode.Value
 
-                    _DeminationDtoList.Add(_DeminationDto)
+                    _DenominationDtoList.Add(_DenominationDto)
 
-                    DemnationAmount = _DeminationDto.NoOfCurrency * _DeminationDto.DenominationValue
+                    DenominationAmount = _DenominationDto.NoOfCurrency * _DenominationDto.DenominationValue
                 End If
 
-                Total_Cash += DemnationAmount
+                Total_Cash += DenominationAmount
             Next
 
 
-            _cashCloseDto.DenomintionList = _DeminationDtoList
+            _cashCloseDto.DenominationList = _DenominationDtoList
             _cashCloseDto.UserCode = Session("UserCode")
             _cashCloseDto.MultiHospitalCode = Session("HoCode")
             CashTypeLedger = _cashCloseBll.Shiftflagvalue()
 
-            If CashTypeLedger IsNot Nothing AndAlso CashTypeLedger <> "" AndAlso CashTypeLedger <> "Y" AndAlso _DeminationDtoList.Count = 0 Then
+            If CashTypeLedger IsNot Nothing AndAlso CashTypeLedger <> "" AndAlso CashTypeLedger <> "Y" AndAlso _DenominationDtoList.Count = 0 Then
                 RunScript("ShowError('Warning','No Entry Found...');", False)
 
                 disablingContrls()

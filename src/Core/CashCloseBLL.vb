@@ -58,7 +58,7 @@ Namespace Cylaza.Mediware.CAS.Core
             Using con As NpgsqlConnection = DataAccess.OpenConnection()
                 Using tran As NpgsqlTransaction = con.BeginTransaction()
                     DataAccess.NewCommand(con, "DELETE FROM cash_close_denomination WHERE cmc_slno = @cmc", "cmc", CInt(cmcSlno)).ExecuteNonQuery()
-                    For Each denomination As DenominationDto In cashCloseDto.DenomintionList
+                    For Each denomination As DenominationDto In cashCloseDto.DenominationList
                         DataAccess.NewCommand(con,
                             "INSERT INTO cash_close_denomination (cmc_slno, cdn_slno, ncurrency, ncoin, cdn_totalamount, us_code, ho_code, edit_us_code) " &
                             "VALUES (@cmc, @cdn, @currency, @coin, @amount, @us, @ho, @editUser)",

@@ -2,7 +2,7 @@ Namespace Cylaza.Mediware.CAS.Domain
     Public Class DenominationDto
         Public Property DenominationSerial As Integer
         Public Property DenominationValue As Decimal
-        Public Property DenominatioType As Char
+        Public Property DenominationType As Char
         Public Property NoOfCoin As Integer
         Public Property NoOfCurrency As Integer
         Public Property adUserCode As String

@@ -335,7 +335,7 @@ Partial Class Indent_CashCloseViewNew
             If CashTypeLedger IsNot Nothing AndAlso CashTypeLedger <> "" AndAlso CashTypeLedger <> "Y" AndAlso _DenominationDtoList.Count = 0 Then
                 RunScript("ShowError('Warning','No Entry Found...');", False)
 
-                disablingContrls()
+                ClearDenominationEntries()
                 lblTotalAmount.Visible = False
                 Exit Sub
             End If
@@ -354,7 +354,7 @@ Partial Class Indent_CashCloseViewNew
         End Try
     End Sub
 
-    Protected Sub disablingContrls()
+    Protected Sub ClearDenominationEntries()
 
         Try
 

@@ -8,10 +8,6 @@ Imports System.Web.UI.HtmlControls
 Partial Class Indent_CashCloseViewNew
     Inherits System.Web.UI.Page
 
-    Dim RightsCount As Boolean
-    Dim strdte As String
-    Dim _dtDenominations As New DataTable
-    Dim totlAmount As Double
     Dim crcode As String
     Dim crname As String
     Dim _genFun As New GenFunction
@@ -44,14 +40,7 @@ Partial Class Indent_CashCloseViewNew
     Public Function LoadRepeater() As Boolean
         Try
             Dim _coll As New DataTable
-            Dim dtUserDuration As New DataTable
-            Dim userColl As New UserCollectionDto
-            Dim BLL As New CollectionBLL
             Dim _genFun As New GenFunction
-
-            If hidUserName.Value <> "" Then
-                userColl.COL_USCODE = hidUserName.Value.Trim
-            End If
 
             Dim _dat As Date
             Dim _Enddate As Date
@@ -82,7 +71,6 @@ Partial Class Indent_CashCloseViewNew
             End If
 
 
-            Dim _dset As New DataTable
             Dim _BLL As New CashCloseBLL
 
 
@@ -105,8 +93,6 @@ Partial Class Indent_CashCloseViewNew
                 tr3.Visible = False
                 rptCollection.DataSource = _coll
                 rptCollection.DataBind()
-                Dim menu As New MenuBLL
-                Dim _coll1 As New DataTable
 
             Else
                 btback.Visible = False

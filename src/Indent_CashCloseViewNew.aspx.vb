@@ -14,7 +14,6 @@ Partial Class Indent_CashCloseViewNew
 
     Protected Sub Page_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
-            Dim _genFun As New GenFunction
             _genFun.CheckSession()
             If Not Page.IsPostBack Then
                 txtStartDate.Value = Date.Now.Date.AddDays(-3).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
@@ -40,7 +39,6 @@ Partial Class Indent_CashCloseViewNew
     Public Function LoadRepeater() As Boolean
         Try
             Dim _coll As New DataTable
-            Dim _genFun As New GenFunction
 
             Dim _dat As Date
             Dim _Enddate As Date
@@ -228,7 +226,6 @@ Partial Class Indent_CashCloseViewNew
 
             Catch ex As Exception
                 Me.RunScript("ShowError('Error','" & ex.Message & "');", False) 'Displaying Message
-                Dim _genFun As New GenFunction
                 _genFun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
             End Try
         End If
@@ -273,7 +270,6 @@ Partial Class Indent_CashCloseViewNew
 
         Catch ex As Exception
             Me.RunScript("ShowError('Error','" & ex.Message & "');", False) 'Displaying Message
-            Dim _genFun As New GenFunction
             _genFun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
     End Sub

@@ -38,7 +38,7 @@ Partial Class Indent_CashCloseViewNew
 
     Public Function LoadRepeater() As Boolean
         Try
-            Dim _coll As New DataTable
+            Dim _coll As DataTable
 
             Dim _dat As Date
             Dim _Enddate As Date
@@ -123,8 +123,8 @@ Partial Class Indent_CashCloseViewNew
     End Sub
 
     Protected Sub rptCollection_ItemCommand(source As Object, e As System.Web.UI.WebControls.RepeaterCommandEventArgs) Handles rptCollection.ItemCommand
-        Dim cmcSl As String = CStr(e.CommandArgument)
-        hdnPrintSerial.Value = CStr(e.CommandArgument)
+        Dim cmcSl As String = e.CommandArgument
+        hdnPrintSerial.Value = e.CommandArgument
         hdnCmcSlno.Value = cmcSl
 
         Dim BLL As New CashCloseBLL
@@ -189,7 +189,7 @@ Partial Class Indent_CashCloseViewNew
 
                 Dim menuBll As New MenuBLL
 
-                Dim dt1 As New DataTable
+                Dim dt1 As DataTable
                 dt1 = menuBll.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "CL", "S", "")
                 If dt1.Select("CMENU_UNIQUEID='CL_EDIT_CASHCLOSE'").Length > 0 Then
 
@@ -367,7 +367,7 @@ Partial Class Indent_CashCloseViewNew
         Dim item As RepeaterItem = e.Item
 
         Dim menuBll As New MenuBLL
-        Dim dt As New DataTable
+        Dim dt As DataTable
         dt = menuBll.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "CL", "S", "")
 
         Dim _Elimgbtn As ImageButton

@@ -111,8 +111,8 @@ Partial Class collection_cashcloseview_aspx
 
     ''' <summary>
     ''' The head's children are rendered here by position, not by walking the collection. Index 0 to
-    ''' 5 must match the order they are added at 668 to 673; reordering either side changes which
-    ''' tag lands where.
+    ''' 5 must match the order they are added in __BuildControl__control2; reordering either side
+    ''' changes which tag lands where.
     ''' </summary>
     Private Sub __Render__control2(ByVal __w As HtmlTextWriter, ByVal parameterContainer As Control)
         parameterContainer.Controls(0).RenderControl(__w)
@@ -704,9 +704,9 @@ Partial Class collection_cashcloseview_aspx
         ' Browsers do not submit disabled inputs. On postback, a disabled box's value does not
         ' come from what the user sees in the page.
         Dim container As IDataItemContainer = CType(target.BindingContainer, IDataItemContainer)
-        ' The currency count box is disabled for rows whose type code is "P". The coin box at 1235
-        ' is disabled for "C". A row with either code therefore has exactly one editable count,
-        ' and any other code leaves both boxes open.
+        ' The currency count box is disabled for rows whose type code is "P". The coin box
+        ' (__DataBinding__control39) is disabled for "C". A row with either code therefore has
+        ' exactly one editable count, and any other code leaves both boxes open.
         target.Disabled = CBool(IIf(container.DataItem("CDC_DENOTYPE") = "P", True, False))
         target.Value = Convert.ToString(container.DataItem("NCURRENCY"), CultureInfo.CurrentCulture)
     End Sub
@@ -1178,15 +1178,16 @@ Partial Class collection_cashcloseview_aspx
     <DebuggerNonUserCode()>
     Protected Overrides Sub FrameworkInitialize()
         MyBase.FrameworkInitialize()
-        ' The resource pointer must be set before the tree is built. The builders at 809, 868 and
-        ' 1554, and the render method at 685, all read through this pointer.
+        ' The resource pointer must be set before the tree is built. The builders
+        ' __BuildControl__control11, __BuildControl__control13 and __BuildControl__control47, and
+        ' the render method __Render__control2, all read through this pointer.
         Me.SetStringResourcePointer(__stringResource, 0)
         Me.__BuildControlTree(Me)
-        ' Attaches the two files listed at 600 and 601 as dependencies of the response.
+        ' Attaches the two files listed in the constructor as dependencies of the response.
         Me.AddWrappedFileDependencies(__fileDependencies)
         ' Turns on request validation. The first read of the form, query string or cookies throws
         ' if any posted value looks like markup, such as a count box containing "<b". This covers
-        ' the Request("Module") read at 686.
+        ' the Request("Module") read in __Render__control2.
         Me.Request.ValidateInput()
     End Sub
 

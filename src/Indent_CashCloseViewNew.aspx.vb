@@ -281,7 +281,7 @@ Partial Class Indent_CashCloseViewNew
             Dim _DenominationDto As DenominationDto
             Dim _DenominationDtoList As New List(Of DenominationDto)
             Dim _cashCloseBll As New CashCloseBLL
-            Dim CashTypeLedger As String
+            Dim ShiftFlag As String
 
 
             Dim Total_Cash As Integer
@@ -312,9 +312,9 @@ Partial Class Indent_CashCloseViewNew
             _cashCloseDto.DenominationList = _DenominationDtoList
             _cashCloseDto.UserCode = Session("UserCode")
             _cashCloseDto.MultiHospitalCode = Session("HoCode")
-            CashTypeLedger = _cashCloseBll.Shiftflagvalue()
+            ShiftFlag = _cashCloseBll.Shiftflagvalue()
 
-            If CashTypeLedger IsNot Nothing AndAlso CashTypeLedger <> "" AndAlso CashTypeLedger <> "Y" AndAlso _DenominationDtoList.Count = 0 Then
+            If ShiftFlag IsNot Nothing AndAlso ShiftFlag <> "" AndAlso ShiftFlag <> "Y" AndAlso _DenominationDtoList.Count = 0 Then
                 RunScript("ShowError('Warning','No Entry Found...');", False)
 
                 ClearDenominationEntries()
